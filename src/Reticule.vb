@@ -282,7 +282,7 @@ Public Class Reticule
     ''' resize, move or first show.
     ''' </summary>
     Private Sub Form1_OnPaint(ByVal sender As Object, ByVal pe As System.EventArgs) _
-Handles MyBase.Resize, MyBase.ResizeBegin, MyBase.ResizeEnd, MyBase.Move, MyBase.Shown
+Handles MyBase.Resize, MyBase.ResizeBegin, MyBase.ResizeEnd, MyBase.Move, MyBase.Shown, MyBase.Paint
         If OkPourDessiner Then
             DrawReticle(reticuleencours, ClientSize.Width, ClientSize.Height - 1)
         End If
