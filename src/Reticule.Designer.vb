@@ -144,7 +144,7 @@ Partial Class Reticule
         Me.ReticuleUpDown.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.ReticuleUpDown.BackColor = System.Drawing.SystemColors.Control
         Me.ReticuleUpDown.Location = New System.Drawing.Point(488, 426)
-        Me.ReticuleUpDown.Maximum = New Decimal(New Integer() {9, 0, 0, 0})
+        Me.ReticuleUpDown.Maximum = New Decimal(New Integer() {10, 0, 0, 0})
         Me.ReticuleUpDown.Name = "ReticuleUpDown"
         Me.ReticuleUpDown.Size = New System.Drawing.Size(41, 20)
         Me.ReticuleUpDown.TabIndex = 11

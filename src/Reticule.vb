@@ -52,8 +52,8 @@ Public Class Reticule
         reticuleencours = DefaultRet
 
         ComboDimRond.Text = "Pixel"
-        TailleRond.Value = RetSize.ToString
         RetSize = 25
+        TailleRond.Value = RetSize.ToString
         OkPourDessiner = True
 
         DrawReticle(reticuleencours, ClientSize.Width, ClientSize.Height - 1)
@@ -307,7 +307,7 @@ Handles MyBase.Resize, MyBase.ResizeBegin, MyBase.ResizeEnd, MyBase.Move, MyBase
             angleencours = AngleSelector.Value - 90
         ElseIf AngleSelector.Value < 270 Then
             angleencours = AngleSelector.Value - 180
-        ElseIf AngleSelector.Value < 359 Then
+        ElseIf AngleSelector.Value < 360 Then
             angleencours = AngleSelector.Value - 270
         End If
         If OkPourDessiner Then
@@ -352,8 +352,8 @@ Handles MyBase.Resize, MyBase.ResizeBegin, MyBase.ResizeEnd, MyBase.Move, MyBase
             ' Text that does not parse is cleared, which also forces the unit back to Pixel.
             Double.Parse(PixelSize.Text)
         Catch ex As Exception
-            ComboDimRond.Text = "Pixel"
             PixelSize.Text = ""
+            ComboDimRond.Text = "Pixel"
             Dimension = DimPixel
         End Try
 
@@ -372,8 +372,8 @@ Handles MyBase.Resize, MyBase.ResizeBegin, MyBase.ResizeEnd, MyBase.Move, MyBase
         Try
             Integer.Parse(FocaleSize.Text)
         Catch ex As Exception
-            ComboDimRond.Text = "Pixel"
             FocaleSize.Text = ""
+            ComboDimRond.Text = "Pixel"
             Dimension = DimPixel
         End Try
 
