@@ -103,6 +103,7 @@ Public Class Reticule
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
         ' A fresh drawing surface is taken so that its area matches the new client size.
+        If g IsNot Nothing Then g.Dispose()
         g = Me.CreateGraphics()
         If OkPourDessiner Then
             DrawReticle(reticuleencours, ClientSize.Width, ClientSize.Height - 1)
@@ -145,7 +146,8 @@ Public Class Reticule
             strres = ""
         End If
         Me.Text = "Reticule     " & ClientSize.Width & " X " & ClientSize.Height & strres & "     www.fensatia-astro.example"
-        If Dimension = DimPixel Then
+        ' A pixel size of 0 gives no resolution to turn arc units into pixels, so the size stays in pixels.
+        If Dimension = DimPixel Or Resolution = 0 Or Double.IsNaN(Resolution) Then
             aRonde = RetSize
 
         ElseIf Dimension = DimArcSec Then
@@ -161,8 +163,9 @@ Public Class Reticule
         aRonde = aRonde + 1
 
       
-        If aRonde < 1 Then
-            aRonde = 1
+        ' The pen below needs a width of at least 2 to split into two strands.
+        If aRonde < 2 Then
+            aRonde = 2
 
 
         End If
@@ -274,6 +277,8 @@ Public Class Reticule
             g.DrawLine(pn, a1x0, a1y0, a1x1, a1y1)
             g.DrawLine(pn, a2x0, a2y0, a2x1, a2y1)
         End If
+        pn.Dispose()
+        pn2.Dispose()
     End Sub
 
 
@@ -452,6 +457,7 @@ Handles MyBase.Resize, MyBase.ResizeBegin, MyBase.ResizeEnd, MyBase.Move, MyBase
         Next
       
       End If
+      g.Dispose()
       g = Me.CreateGraphics()
       ' Refresh repaints the form in its new colours and wipes the reticle, so the reticle is
       ' drawn again afterwards.

@@ -101,6 +101,10 @@ Public Class ReticuleTests
             Assert.Contains("résolution : 1.1124 arcsec/pixel", form.Text)
             form.ComboDimRond.SelectedItem = "ArcSec"
             Assert.Equal(Global.Reticule.Reticule.DimArcSec, form.Dimension)
+            form.PixelSize.Text = "0"
+            Assert.Equal(0.0, form.Resolution)
+            form.FocaleSize.Text = "0"
+            form.PixelSize.Text = "5.4"
             form.FocaleSize.Text = "abc"
             Assert.Equal("", form.FocaleSize.Text)
             Assert.Equal("Pixel", form.ComboDimRond.Text)
