@@ -1,5 +1,4 @@
 Imports System.Windows.Forms
-Imports System.Windows
 
 
 ''' <summary>
