@@ -29,7 +29,7 @@ Public Class Reticule
     Public Const DimArcSec As Integer = 2
     Public Const DimArcMin As Integer = 3
 
-    Public Dimension As Integer = 1
+    Public Dimension As Integer = DimPixel
     Public RetSize As Integer = 21
     Public Angle As Integer
     Public Resolution As Double
@@ -52,7 +52,7 @@ Public Class Reticule
 
         ComboDimRond.Text = "Pixel"
         RetSize = 25
-        TailleRond.Value = RetSize.ToString
+        TailleRond.Value = RetSize
         OkPourDessiner = True
 
         DrawReticle(reticuleencours, ClientSize.Width, ClientSize.Height - 1)
@@ -422,12 +422,12 @@ Handles MyBase.Resize, MyBase.ResizeBegin, MyBase.ResizeEnd, MyBase.Move, MyBase
 
 
         ' Wraps 0 to 9 and 10 to 1, so the spinner loops over the reticle codes.
-        If Convert.ToDouble(ReticuleUpDown.Value) = "0" Then
+        If ReticuleUpDown.Value = 0 Then
             ReticuleUpDown.Value = 9
         End If
 
 
-        If Convert.ToDouble(ReticuleUpDown.Value) = "10" Then
+        If ReticuleUpDown.Value = 10 Then
             ReticuleUpDown.Value = 1
 
         End If
@@ -449,10 +449,10 @@ Handles MyBase.Resize, MyBase.ResizeBegin, MyBase.ResizeEnd, MyBase.Move, MyBase
         Next
       Else
         ' Restores the system control colours.
-        BackColor = Color.FromName(KnownColor.Control.ToString)
+        BackColor = SystemColors.Control
         For i = 0 To Me.Controls.Count - 1
-          Me.Controls(i).BackColor = Color.FromName(KnownColor.Control.ToString)
-          Me.Controls(i).ForeColor = Color.FromName(KnownColor.ControlText.ToString)
+          Me.Controls(i).BackColor = SystemColors.Control
+          Me.Controls(i).ForeColor = SystemColors.ControlText
         Next
       
       End If
