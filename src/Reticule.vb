@@ -389,8 +389,6 @@ Handles MyBase.Resize, MyBase.ResizeBegin, MyBase.ResizeEnd, MyBase.Move, MyBase
 
     Private Sub TailleRond_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TailleRond.MouseUp, TailleRond.Validated, TailleRond.TextChanged
         Try
-            Integer.Parse(TailleRond.Text)
-
             RetSize = Integer.Parse(TailleRond.Text)
 
             ' Even sizes move up to the next odd value, so 20 becomes 21. The upper bound matches
