@@ -83,16 +83,16 @@ Public Class Reticule
             End If
 
 
-            Dim tmp As Decimal = AngleSelector.Value + DeltaPos
+            Dim newAngle As Decimal = AngleSelector.Value + DeltaPos
             ' Keeps the value inside the spinner's range of -1 to 360, since an out-of-range Value
             ' throws.
-            If tmp > 360 Then
-                tmp = tmp - 360
+            If newAngle > 360 Then
+                newAngle = newAngle - 360
             End If
-            If tmp < 0 Then
-                tmp = tmp + 360
+            If newAngle < 0 Then
+                newAngle = newAngle + 360
             End If
-            AngleSelector.Value = tmp
+            AngleSelector.Value = newAngle
 
 
         End If
@@ -180,11 +180,11 @@ Public Class Reticule
         a1x1 = MyWidth
         ' angleencours stays within 0 to 89, so the tangent stays finite. At 45° with centre (316,
         ' 223), the line runs from y = 539 to y = -93.
-        a1y0 = Math.Round(centreY + Math.Tan(AngleEnCours * Math.PI / 180) * centreX)
-        a1y1 = Math.Round(centreY - Math.Tan(AngleEnCours * Math.PI / 180) * centreX)
+        a1y0 = Math.Round(centreY + Math.Tan(angleencours * Math.PI / 180) * centreX)
+        a1y1 = Math.Round(centreY - Math.Tan(angleencours * Math.PI / 180) * centreX)
 
-        a2x0 = Math.Round(centreX - Math.Tan(AngleEnCours * Math.PI / 180) * centreY)
-        a2x1 = Math.Round(centreX + Math.Tan(AngleEnCours * Math.PI / 180) * centreY)
+        a2x0 = Math.Round(centreX - Math.Tan(angleencours * Math.PI / 180) * centreY)
+        a2x1 = Math.Round(centreX + Math.Tan(angleencours * Math.PI / 180) * centreY)
         a2y0 = 0
         a2y1 = MyHeight
         ' efface fond
